@@ -192,7 +192,7 @@ Public Class usrSlotWheel
     Private Sub InitializeImages()
         Dim iImageCount As Integer = lblImage.ImageList.Images.Count
         Randomize()
-        Dim iRandom As Object = Rnd() * iImageCount
+        Dim iRandom As Object = Int(Rnd() * iImageCount)
         lblPreviousImage.ImageIndex = (iRandom - 1) Mod iImageCount
         lblImage.ImageIndex = iRandom
         lblNextImage.ImageIndex = (iRandom + 1) Mod iImageCount
