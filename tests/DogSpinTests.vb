@@ -128,11 +128,10 @@ Public Class DogSpinTests
         Assert.Equal("WINNER", MessageAfterRound(frm, 19996, 2, 1, 5))
         Assert.True(frm.IsDisposed)
 
-        Using frm
-            frm = New frmDogSpin()
-            Assert.Null(MessageAfterRound(frm, 19995, 2, 1, 5))
-            Assert.Equal(20000, Pile(frm))
-            Assert.False(frm.IsDisposed)
+        Using atLimit As New frmDogSpin()
+            Assert.Null(MessageAfterRound(atLimit, 19995, 2, 1, 5))
+            Assert.Equal(20000, Pile(atLimit))
+            Assert.False(atLimit.IsDisposed)
         End Using
     End Sub
 
