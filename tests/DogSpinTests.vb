@@ -175,7 +175,9 @@ Public Class DogSpinTests
             first.Close()
             Application.DoEvents()
             btnPayouts.PerformClick()
-            Assert.NotSame(first, payouts().Single())
+            Using second As frmPayouts = payouts().Single()
+                Assert.NotSame(first, second)
+            End Using
         End Using
     End Sub
 
