@@ -102,6 +102,8 @@ Public Class frmDogSpin
                 nPile = 1
             End If
             lblCurrentPileValue.Text = (nPile.ToString)
+            ' A 0 payout leaves the text unchanged, so TextChanged does not fire to shrink the bet.
+            ResetBetAmount()
             lblSpinResult.ForeColor = Color.Red
             lblSpinResult.Text = "* * * W I N N E R * * *"
             ' The bank can only break on a win, and only when strictly over MAX_PILE_AMOUNT.

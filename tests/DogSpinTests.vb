@@ -93,6 +93,13 @@ Public Class DogSpinTests
             Assert.Equal(1, Pile(frm))
             Assert.Equal("* * * W I N N E R * * *", frm.Controls("lblSpinResult").Text)
         End Using
+        Using frm As New frmDogSpin()
+            ' A win that pays 0 leaves the pile text unchanged; the bet must still shrink to the pile.
+            PlayRound(frm, 5, 3, 1, 2, 4)
+            Assert.Equal(2, Pile(frm))
+            Assert.Equal(2D, Bet(frm).Maximum)
+            Assert.Equal(2D, Bet(frm).Value)
+        End Using
     End Sub
 
     ' Plays a round on a shown form and returns the caption of the message box it showed, if any,
