@@ -28,17 +28,21 @@ Public Class usrSlotWheel
 
 
     Private Sub usrSlotWheel_Paint(ByVal sender As Object, ByVal pea As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+        Dim penDivider As New Pen(Color.FromArgb(64, 0, 0, 0))
         With lblPreviousImage
-            pea.Graphics.DrawLine(New Pen(Color.FromArgb(64, 0, 0, 0)), _
+            pea.Graphics.DrawLine(penDivider, _
                 .Left, .Top + .Height, .Left + .Width, .Top + .Height)
         End With
         With lblNextImage
-            pea.Graphics.DrawLine(New Pen(Color.FromArgb(64, 0, 0, 0)), _
+            pea.Graphics.DrawLine(penDivider, _
                 .Left, .Top - 1, .Left + .Width, .Top - 1)
         End With
+        penDivider.Dispose()
         Select Case m_iBorderStyle
             Case System.Windows.Forms.BorderStyle.FixedSingle
-                pea.Graphics.DrawRectangle(New Pen(m_clrBorderColor), 0, 0, Width - 1, Height - 1)
+                Dim penBorder As New Pen(m_clrBorderColor)
+                pea.Graphics.DrawRectangle(penBorder, 0, 0, Width - 1, Height - 1)
+                penBorder.Dispose()
             Case System.Windows.Forms.BorderStyle.None
                 ' do nothing
             Case System.Windows.Forms.BorderStyle.Fixed3D
@@ -51,6 +55,8 @@ Public Class usrSlotWheel
                     .DrawLine(penWhite, 0, Height - 1, Width - 1, Height - 1)
                     .DrawLine(penWhite, Width - 1, Height - 1, Width - 1, 1)
                 End With
+                penBlack.Dispose()
+                penWhite.Dispose()
         End Select
 
     End Sub
@@ -193,7 +199,7 @@ Public Class usrSlotWheel
         Dim iImageCount As Integer = lblImage.ImageList.Images.Count
         Randomize()
         Dim iRandom As Object = Int(Rnd() * iImageCount)
-        lblPreviousImage.ImageIndex = (iRandom - 1) Mod iImageCount
+        lblPreviousImage.ImageIndex = (iRandom + iImageCount - 1) Mod iImageCount
         lblImage.ImageIndex = iRandom
         lblNextImage.ImageIndex = (iRandom + 1) Mod iImageCount
     End Sub
