@@ -99,7 +99,7 @@ Public Class usrSlotWheel
     ''' centre 39, the result is previous 39, centre 0, next 1.
     ''' </summary>
     Private Sub RollImage()
-        Dim iImageCount As Int16 = lblImage.ImageList.Images.Count
+        Dim iImageCount As Short = lblImage.ImageList.Images.Count
         Dim iPreviousImageIndex As Short = lblImage.ImageIndex Mod iImageCount
         Dim iImageIndex As Short = (lblImage.ImageIndex + 1) Mod iImageCount
         Dim iNextImageIndex As Short = (lblImage.ImageIndex + 2) Mod iImageCount
@@ -198,7 +198,7 @@ Public Class usrSlotWheel
     Private Sub InitializeImages()
         Dim iImageCount As Integer = lblImage.ImageList.Images.Count
         Randomize()
-        Dim iRandom As Object = Int(Rnd() * iImageCount)
+        Dim iRandom As Integer = Int(Rnd() * iImageCount)
         lblPreviousImage.ImageIndex = (iRandom + iImageCount - 1) Mod iImageCount
         lblImage.ImageIndex = iRandom
         lblNextImage.ImageIndex = (iRandom + 1) Mod iImageCount
