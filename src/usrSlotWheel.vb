@@ -183,8 +183,8 @@ Public Class usrSlotWheel
         End Get
     End Property
 
-    Public Sub SpinWheel(ByVal SlowdownDelayInMilliseconds As Short)
-        m_iWheelSlowdownDelay = SlowdownDelayInMilliseconds
+    Public Sub SpinWheel(ByVal SlowdownDelayInTicks As Short)
+        m_iWheelSlowdownDelay = SlowdownDelayInTicks
         Me.tmrRotationSpeed.Enabled = True
     End Sub
     Public Sub SpinWheel()
