@@ -33,11 +33,11 @@ Public Class frmDogSpin
         Me.UsrSlotWheel1.BorderStyle = BorderStyle.FixedSingle
         ' The three ranges never overlap (25-50, 250-275, 500-525), so wheel 3 always gets the
         ' largest argument. Scoring and re-enabling Spin happen only in wheel 3's stop handler.
-        Me.UsrSlotWheel1.SpinWheel(CShort(Rnd() * 25% + 25%))
+        Me.UsrSlotWheel1.SpinWheel(CShort(Rnd() * 25 + 25))
         Me.UsrSlotWheel2.BorderStyle = BorderStyle.FixedSingle
-        Me.UsrSlotWheel2.SpinWheel(CShort(Rnd() * 25% + 250%))
+        Me.UsrSlotWheel2.SpinWheel(CShort(Rnd() * 25 + 250))
         Me.UsrSlotWheel3.BorderStyle = BorderStyle.FixedSingle
-        Me.UsrSlotWheel3.SpinWheel(CShort(Rnd() * 25% + 500%))
+        Me.UsrSlotWheel3.SpinWheel(CShort(Rnd() * 25 + 500))
         DeductBet()
     End Sub
 
